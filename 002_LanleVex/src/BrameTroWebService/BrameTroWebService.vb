@@ -15,7 +15,7 @@ Namespace BrameTroWebService
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.lanrelio.com/brametrowebservice/")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.brametrosoftware.com/brametrowebservice/")>  _
     Public Class FF_StateInfo
         
         Private stateIDField As Integer
@@ -97,7 +97,7 @@ Namespace BrameTroWebService
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.lanrelio.com/brametrowebservice/")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.brametrosoftware.com/brametrowebservice/")>  _
     Public Class FF_CountryInfo
         
         Private countryIDField As Integer
@@ -142,7 +142,7 @@ Namespace BrameTroWebService
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
-     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.lanrelio.com/brametrowebservice/")>  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.brametrosoftware.com/brametrowebservice/")>  _
     Public Class DataVehicle
         
         Private appIDField As Integer
@@ -387,5 +387,79 @@ Namespace BrameTroWebService
             End Get
         End Property
     End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class GetBrameTroRegistrationCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As RegistrationVehicle
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),RegistrationVehicle)
+            End Get
+        End Property
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class CreateRegistrationCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CStr(Me.results(0))
+            End Get
+        End Property
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetBrameTroRegistrationCompletedEventHandler(ByVal sender As Object, ByVal e As GetBrameTroRegistrationCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub RegisterBrameTroEvaluationCompletedEventHandler(ByVal sender As Object, ByVal e As RegisterBrameTroEvaluationCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub RegisterBrameTroCompletedEventHandler(ByVal sender As Object, ByVal e As RegisterBrameTroCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetSupportFilesCompletedEventHandler(ByVal sender As Object, ByVal e As GetSupportFilesCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub CreateRegistrationCompletedEventHandler(ByVal sender As Object, ByVal e As CreateRegistrationCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub CreateRegistrationByIDCompletedEventHandler(ByVal sender As Object, ByVal e As CreateRegistrationByIDCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetRegistrationByRegIDCompletedEventHandler(ByVal sender As Object, ByVal e As GetRegistrationByRegIDCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.3053")>  _
+    Public Delegate Sub GetVersionCompletedEventHandler(ByVal sender As Object, ByVal e As GetVersionCompletedEventArgs)
     
 End Namespace
