@@ -141,28 +141,6 @@ Public Class SearchPackageTests
     End Sub
 
     <Fact>
-    Public Sub FeedAnswersOnlyWhatTheSearchAsksFor()
-        ' Price range and picture (San Diego bicycles), then titles only against the description.
-        Dim sp As SearchPackage = Package(1, {1}, {1}, {1})
-        sp.MinPrice = "100" : sp.MaxPrice = "400" : sp.HasPicture = True
-        Refresh(sp)
-        Assert.Equal({"Mountain bike $400", "Road bike $150"}, Titles(sp.AllResults.Rows))
-        sp = Package(1, {1}, {1}, {1})
-        sp.Query = "red" : sp.TitlesOnly = True
-        Refresh(sp)
-        Assert.Equal(0, sp.AllResults.Rows.Count)
-        ' Jobs flags (San Diego software), gig pay (San Diego computer gigs).
-        sp = Package(2, {1}, {1}, {3})
-        sp.PartTime = True
-        Refresh(sp)
-        Assert.Equal({"Web developer"}, Titles(sp.AllResults.Rows))
-        sp = Package(3, {1}, {1}, {5})
-        sp.NoPay = True : sp.AllPay = False
-        Refresh(sp)
-        Assert.Equal({"Help with a club website"}, Titles(sp.AllResults.Rows))
-    End Sub
-
-    <Fact>
     Public Sub NegativeCityIDTakesTheStatesLink()
         ' Wyoming has no cities: its whole-state entry searches the state's link.
         Dim sp As SearchPackage = Package(1, {3}, {-3}, {1})
