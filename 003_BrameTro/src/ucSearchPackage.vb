@@ -346,13 +346,13 @@ Public Class ucSearchPackage
 
 
         Select Case oSearchPkg.SearchType
-            Case SearchPackage.eSearchType.SearchForSale
+            Case SearchPackage.eSearchType.ForSale
                 grpForSale.Visible = True
                 grpGigs.Visible = False
                 grpJobs.Visible = False
                 mtxtMinPrice.Text = oSearchPkg.MinPrice
                 mtxtMaxPrice.Text = oSearchPkg.MaxPrice
-            Case SearchPackage.eSearchType.SearchGigs
+            Case SearchPackage.eSearchType.Gigs
                 grpForSale.Visible = False
                 grpGigs.Visible = True
                 grpJobs.Visible = False
@@ -362,7 +362,7 @@ Public Class ucSearchPackage
                     Case oSearchPkg.AllPay : rdoAllPay.Checked = True
                 End Select
 
-            Case SearchPackage.eSearchType.SearchJobs
+            Case SearchPackage.eSearchType.Jobs
                 grpForSale.Visible = False
                 grpGigs.Visible = False
                 grpJobs.Visible = True
@@ -620,15 +620,15 @@ Public Class ucSearchPackage
             oSearchPkg.Category = cboCategory.SelectedItem
             oSearchPkg.SubCategories.Clear()
             Select Case oSearchPkg.SearchType
-                Case SearchPackage.eSearchType.SearchForSale
+                Case SearchPackage.eSearchType.ForSale
                     grpForSale.Visible = True
                     grpJobs.Visible = False
                     grpGigs.Visible = False
-                Case SearchPackage.eSearchType.SearchGigs
+                Case SearchPackage.eSearchType.Gigs
                     grpForSale.Visible = False
                     grpJobs.Visible = False
                     grpGigs.Visible = True
-                Case SearchPackage.eSearchType.SearchJobs
+                Case SearchPackage.eSearchType.Jobs
                     grpForSale.Visible = False
                     grpJobs.Visible = True
                     grpGigs.Visible = False
