@@ -105,7 +105,7 @@ Public Class ButtonX
         End Get
         Set(ByVal value As String)
             _tooltip = value
-            If Tip Is Nothing Then Tip = New System.Windows.Forms.ToolTip
+            If Tip Is Nothing Then Tip = New System.Windows.Forms.ToolTip With {.ShowAlways = True}
             Tip.SetToolTip(Me, value)
         End Set
     End Property
@@ -154,7 +154,7 @@ End Class
 Public Class SuperTooltip
     Inherits System.ComponentModel.Component
 
-    Private ReadOnly Tip As New System.Windows.Forms.ToolTip
+    Private ReadOnly Tip As New System.Windows.Forms.ToolTip With {.ShowAlways = True}
 
     Public Property LicenseKey As String = ""
 

@@ -10,7 +10,7 @@ Friend Class TabStrip
 
     Public Event TabClick(ByVal index As Integer)
 
-    Private ReadOnly Tip As New System.Windows.Forms.ToolTip
+    Private ReadOnly Tip As New System.Windows.Forms.ToolTip With {.ShowAlways = True}
 
     Public Sub New()
         Dock = DockStyle.Top
