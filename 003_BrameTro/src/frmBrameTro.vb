@@ -88,6 +88,8 @@ Public Class frmBrameTro
         itm.Text = oS.SearchName
         itm.Control = pnl
         uc.ParentTab = itm
+        ' Its own binding context, so tabs bound to the same support list keep their own selection.
+        uc.BindingContext = New BindingContext
         uc.Dock = DockStyle.Fill
         uc.Tag = oS
         AddHandler uc.Load, AddressOf SearchLoad
@@ -98,9 +100,13 @@ Public Class frmBrameTro
         barSearches.SelectedDockContainerItem = itm
     End Sub
 
+    ''' <summary>
+    ''' LoadSearch is posted to run once the control and its lists are fully created; run inside
+    ''' Load, Mono's list boxes fail to select in lists not yet laid out.
+    ''' </summary>
     Private Sub SearchLoad(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim uc As ucSearchPackage = CType(sender, ucSearchPackage)
-        uc.LoadSearch(CType(uc.Tag, SearchPackage))
+        uc.BeginInvoke(New Action(Of SearchPackage)(AddressOf uc.LoadSearch), uc.Tag)
     End Sub
 
     Private Function SearchOf(ByVal itm As DevComponents.DotNetBar.DockContainerItem) As ucSearchPackage
@@ -114,28 +120,28 @@ Public Class frmBrameTro
     Private Function ReadSearchPackage(ByVal node As XmlNode) As SearchPackage
         Dim oS As New SearchPackage(node.Attributes("searchname").Value)
         With node.Attributes
-            oS.BarName = .Item("barname").Value
-            oS.SelectedResultsTab = .Item("selectedresultstab").Value
-            oS.SelectedPanel = .Item("selectedpanel").Value
-            oS.PanelCollapsed = CBool(.Item("panelcollapsed").Value)
-            oS.SearchDescription = .Item("searchdescription").Value
-            oS.Enabled = CBool(.Item("enabled").Value)
-            oS.VisualAlert = CBool(.Item("visualalert").Value)
-            oS.AudioAlert = CBool(.Item("audioalert").Value)
-            oS.MaxPrice = .Item("maxprice").Value
-            oS.MinPrice = .Item("minprice").Value
-            oS.Query = .Item("query").Value
-            oS.Exclude = .Item("exclude").Value
-            oS.TitlesOnly = CBool(.Item("titlesonly").Value)
-            oS.HasPicture = CBool(.Item("haspicture").Value)
-            oS.Telecomute = CBool(.Item("telecomute").Value)
-            oS.Contract = CBool(.Item("contract").Value)
-            oS.Internship = CBool(.Item("internship").Value)
-            oS.PartTime = CBool(.Item("parttime").Value)
-            oS.NonProfit = CBool(.Item("nonprofit").Value)
-            oS.Pay = CBool(.Item("pay").Value)
-            oS.NoPay = CBool(.Item("nopay").Value)
-            oS.AllPay = CBool(.Item("allpay").Value)
+            oS.BarName = .ItemOf("barname").Value
+            oS.SelectedResultsTab = .ItemOf("selectedresultstab").Value
+            oS.SelectedPanel = .ItemOf("selectedpanel").Value
+            oS.PanelCollapsed = CBool(.ItemOf("panelcollapsed").Value)
+            oS.SearchDescription = .ItemOf("searchdescription").Value
+            oS.Enabled = CBool(.ItemOf("enabled").Value)
+            oS.VisualAlert = CBool(.ItemOf("visualalert").Value)
+            oS.AudioAlert = CBool(.ItemOf("audioalert").Value)
+            oS.MaxPrice = .ItemOf("maxprice").Value
+            oS.MinPrice = .ItemOf("minprice").Value
+            oS.Query = .ItemOf("query").Value
+            oS.Exclude = .ItemOf("exclude").Value
+            oS.TitlesOnly = CBool(.ItemOf("titlesonly").Value)
+            oS.HasPicture = CBool(.ItemOf("haspicture").Value)
+            oS.Telecomute = CBool(.ItemOf("telecomute").Value)
+            oS.Contract = CBool(.ItemOf("contract").Value)
+            oS.Internship = CBool(.ItemOf("internship").Value)
+            oS.PartTime = CBool(.ItemOf("parttime").Value)
+            oS.NonProfit = CBool(.ItemOf("nonprofit").Value)
+            oS.Pay = CBool(.ItemOf("pay").Value)
+            oS.NoPay = CBool(.ItemOf("nopay").Value)
+            oS.AllPay = CBool(.ItemOf("allpay").Value)
         End With
         Dim countryID As Integer = CInt(node.Attributes("countryid").Value)
         Dim categoryID As Integer = CInt(node.Attributes("categoryid").Value)
