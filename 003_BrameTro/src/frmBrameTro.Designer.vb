@@ -78,6 +78,7 @@ Partial Class frmBrameTro
         Me.Name = "frmBrameTro"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "BrameTro"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         Me.tsMain.ResumeLayout(False)
         Me.tsMain.PerformLayout()
         Me.ResumeLayout(False)
