@@ -126,17 +126,20 @@ Public Class RegistrationVehicle
     Public Ver_Revision As Integer
 End Class
 
+''' <summary>
+''' Text fields the request leaves out go back as empty strings, as the program reads them with Trim.
+''' </summary>
 <XmlType([Namespace]:=Registration.Ns)> _
 Public Class RegistrationInfo
     Public RegistrationID As Integer
-    Public ComputerName As String
-    Public MACAddress As String
-    Public CPUID As String
-    Public UserName As String
-    Public UserCompany As String
-    Public UserEmail As String
-    Public UserPhone As String
-    Public RegistrationCode As String
+    Public ComputerName As String = ""
+    Public MACAddress As String = ""
+    Public CPUID As String = ""
+    Public UserName As String = ""
+    Public UserCompany As String = ""
+    Public UserEmail As String = ""
+    Public UserPhone As String = ""
+    Public RegistrationCode As String = ""
     Public RegistrationDate As Date
     Public StartDate As Date
     Public Registered As Boolean
