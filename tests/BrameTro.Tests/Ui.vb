@@ -27,6 +27,8 @@ Module Ui
         If Not supportLoaded Then
             Call New frmRegister().LoadSupportFiles()
             supportLoaded = True
+            ' The program is started from its own folder, where LoadXMLFile finds the result files.
+            Environment.CurrentDirectory = App.Info.DirectoryPath
         End If
         If Not keepSaved Then
             For Each file As String In IO.Directory.GetFiles(App.Info.DirectoryPath, "*.xml")
