@@ -15,7 +15,7 @@ cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472 TestResults/runn
 xunit=TestResults/runner/xunit.console.exe
 # The forms need a display: a private Xvfb, waited for until it answers.
 n=90; while [ -e /tmp/.X$n-lock ]; do n=$((n + 1)); done
-Xvfb :$n -screen 0 1400x900x24 -nolisten tcp -ac >/dev/null 2>&1 &
+Xvfb :$n -screen 0 1400x900x24 -nolisten tcp -ac -noreset >/tmp/brametro-xvfb.log 2>&1 &
 xpid=$!
 trap 'kill $xpid 2>/dev/null; bash scripts/services.sh stop' EXIT
 for i in $(seq 1 50); do DISPLAY=:$n xdotool getdisplaygeometry >/dev/null 2>&1 && break; sleep 0.2; done
