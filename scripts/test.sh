@@ -18,7 +18,8 @@ n=90; while [ -e /tmp/.X$n-lock ]; do n=$((n + 1)); done
 Xvfb :$n -screen 0 1400x900x24 -nolisten tcp -ac -noreset >/tmp/brametro-xvfb.log 2>&1 &
 xpid=$!
 trap 'kill $xpid 2>/dev/null; bash scripts/services.sh stop' EXIT
-for i in $(seq 1 50); do DISPLAY=:$n xdotool getdisplaygeometry >/dev/null 2>&1 && break; sleep 0.2; done
+for i in $(seq 1 300); do DISPLAY=:$n xdotool getdisplaygeometry >/dev/null 2>&1 && break; sleep 0.2; done
+DISPLAY=:$n xdotool getdisplaygeometry >/dev/null || { echo "Xvfb :$n did not answer"; cat /tmp/brametro-xvfb.log; exit 1; }
 set +e
 DISPLAY=:$n MONO_IOMAP=all timeout 1200 mono "$xunit" \
   tests/BrameTroData.Tests/bin/Debug/net48/BrameTroData.Tests.dll \
