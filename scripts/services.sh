@@ -16,7 +16,8 @@ start)
   su postgres -s /bin/sh -c "$pgbin/pg_ctl -D $run/pg -o '-c listen_addresses=127.0.0.1 -p $PGPORT -k $run' -l $run/pg.log -w start >/dev/null"
   psql -h 127.0.0.1 -p $PGPORT -U postgres -q -c "CREATE ROLE brametro LOGIN PASSWORD 'brametro'" -c 'CREATE DATABASE "BrameTro" OWNER brametro'
   [ -f "$root/001_BrameTroDataData/sql/schema.sql" ] && psql -h 127.0.0.1 -p $PGPORT -U brametro -d BrameTro -q -v ON_ERROR_STOP=1 -f "$root/001_BrameTroDataData/sql/schema.sql" >/dev/null
-  [ -f "$root/stubs/WebServiceStandIn/bin/Debug/net48/WebServiceStandIn.exe" ] && (cd "$root/stubs/WebServiceStandIn/bin/Debug/net48" && nohup mono WebServiceStandIn.exe $WSPORT >$run/standin.log 2>&1 & echo $! >$run/standin.pid) || true
+  # nohup execs mono, so the pid recorded is mono's own and stop ends it.
+  [ -f "$root/stubs/WebServiceStandIn/bin/Debug/net48/WebServiceStandIn.exe" ] && { cd "$root/stubs/WebServiceStandIn/bin/Debug/net48"; nohup mono WebServiceStandIn.exe $WSPORT >$run/standin.log 2>&1 & echo $! >$run/standin.pid; cd "$root"; } || true
   for i in $(seq 1 50); do grep -q "listening" $run/standin.log 2>/dev/null && break; sleep 0.2; done
   ;;
 stop)

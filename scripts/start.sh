@@ -7,7 +7,7 @@ cd "$root"
 bash scripts/install.sh
 dotnet build BrameTro.slnx -v q -nologo
 bash scripts/services.sh start
-trap 'bash scripts/services.sh stop' EXIT
+trap 'bash "$root/scripts/services.sh" stop' EXIT
 cd 003_BrameTro/src/bin/Debug/net48
 x=""; [ -z "$DISPLAY" ] && x="xvfb-run -a"
 MONO_IOMAP=all $x mono BrameTro.exe "$@"

@@ -766,7 +766,12 @@ Public Class ucSearchPackage
         Dim link As System.Uri = Nothing
         If System.Uri.TryCreate(itemLink, System.UriKind.Absolute, link) AndAlso _
            (link.Scheme = System.Uri.UriSchemeHttp OrElse link.Scheme = System.Uri.UriSchemeHttps) Then
-            System.Diagnostics.Process.Start(link.AbsoluteUri)
+            Try
+                System.Diagnostics.Process.Start(link.AbsoluteUri)
+            Catch ex As System.ComponentModel.Win32Exception
+                ' Mono on Linux no longer hands an address to the desktop's opener, so give it to xdg-open.
+                System.Diagnostics.Process.Start("xdg-open", link.AbsoluteUri)
+            End Try
         End If
     End Sub
 

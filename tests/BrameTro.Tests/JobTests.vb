@@ -191,6 +191,29 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub ClickOnATitleHandsItsLinkToTheBrowserAndTheWindowStaysOpen()
+        ' Where no desktop runs, xdg-open hands a web address to $BROWSER: here a script that writes it down.
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath, "brametro-browser")
+        Dim opened As String = IO.Path.Combine(dir, "opened.txt")
+        IO.Directory.CreateDirectory(dir)
+        IO.File.Delete(opened)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "browser.sh"), "echo ""$1"" > """ & opened & """" & vbLf)
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & IO.Path.Combine(dir, "browser.sh"))
+        Dim f As frmBrameTro = OpenMain()
+        Dim uc As ucSearchPackage = Tab(f, 0)
+        Choose(uc, "FOR SALE", {"BICYCLES"}, {"CALIFORNIA"}, {"SAN DIEGO"})
+        Search(uc)
+        Dim grid As BrameTro.Controls.ctrlGrid = uc.grdAllResults
+        ClickCell(grid, "coltitle", 1)
+        Pump(Function() IO.File.Exists(opened) AndAlso IO.File.ReadAllText(opened).EndsWith(vbLf))
+        Environment.SetEnvironmentVariable("BROWSER", Nothing)
+        Assert.Equal(GridRows(grid)(1)("link").ToString & vbLf, IO.File.ReadAllText(opened))
+        Assert.Contains(f, Application.OpenForms.Cast(Of Form))
+        Assert.True(f.Visible)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub NotesDialogSavesOnOkOnly()
         Dim f As frmBrameTro = OpenMain()
         Dim uc As ucSearchPackage = Tab(f, 0)
