@@ -177,8 +177,10 @@ Public Class DataMethodsTests
     End Sub
 
     <Fact>
-    Public Sub DatabaseOwner_AppendsTheDotOnce()
+    Public Sub NewProvider_HoldsNoBuiltInConnectionString_AndAppendsTheOwnersDotOnce()
         Dim provider As New DataProvider
+        ' The connection string comes only from the config file, and the runner's names none.
+        Assert.Null(provider.ConnectionString)
         Assert.Equal("dbo.", provider.DatabaseOwner)
         Assert.Equal("dbo.", provider.DatabaseOwner)
         provider.DatabaseOwner = "sales."

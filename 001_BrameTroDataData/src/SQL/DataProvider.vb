@@ -7,7 +7,8 @@ Public Class DataProvider
 	''' process.
 	''' </summary>
 	Public Sub New()
-		ConnectionString = "Server=dbserver.example;Database=BrameTro;uid=<db-user>;pwd=<db-password>;"
+		' The caller's config file holds the connection string (connectionStrings, name "BrameTro").
+		ConnectionString = System.Configuration.ConfigurationManager.ConnectionStrings("BrameTro")?.ConnectionString
 		DatabaseOwner = "dbo"
 		ObjectQualifier = ""
 	End Sub
