@@ -23,14 +23,14 @@ Public Class SearchPackage
 #Region " Search Package "
 
     ''' <summary>
-    ''' Does nothing when the file name is blank or the file is not found. The path is resolved from
-    ''' the current directory.
+    ''' Does nothing when the file name is blank or the file is not found. Reads from the
+    ''' application folder, where SaveResultsToFile writes.
     ''' </summary>
     Public Sub LoadXMLFile()
         If ResultsFileName.Trim.Length > 0 Then
-            If My.Computer.FileSystem.FileExists(ResultsFileName) Then
+            If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\" & ResultsFileName) Then
                 Dim doc As New XmlDocument
-                doc.Load(ResultsFileName)
+                doc.Load(My.Application.Info.DirectoryPath & "\" & ResultsFileName)
                 GetXMLResults(doc)
             End If
         End If

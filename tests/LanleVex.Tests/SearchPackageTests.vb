@@ -73,15 +73,15 @@ Public Class SearchPackageTests
         Assert.Equal(" Red road bike, 54 cm frame ", road("description"))
         road("notes") = "call after six"
 
-        ' SaveResultsToFile writes under the application folder, LoadXMLFile reads the current one.
+        ' Both write and read under the application folder, whatever the current one is.
         Dim folder As String = Environment.CurrentDirectory
-        Environment.CurrentDirectory = My.Application.Info.DirectoryPath
+        Environment.CurrentDirectory = IO.Path.GetTempPath
         Try
             sp.SaveResultsToFile()
             Dim loaded As New SearchPackage(New TestSettings)
             loaded.SearchName = sp.SearchName
             loaded.LoadXMLFile()
-            IO.File.Delete(sp.ResultsFileName)
+            IO.File.Delete(IO.Path.Combine(My.Application.Info.DirectoryPath, sp.ResultsFileName))
             Assert.Equal(Titles(sp.AllResults.Rows), Titles(loaded.AllResults.Rows))
             Assert.Equal(2, loaded.NewResults.Count)
             Dim saved As DataRow = loaded.AllResults.Rows.Find(road("link"))
