@@ -176,7 +176,7 @@ Partial Class frmDesc
         Me.btnDelete.Location = New System.Drawing.Point(12, 639)
         Me.btnDelete.Margin = New System.Windows.Forms.Padding(4)
         Me.btnDelete.Name = "btnDelete"
-        Me.btnDelete.PressedImage = My.Resources.Resources.respond_highlight
+        Me.btnDelete.PressedImage = My.Resources.Resources.delete_highlight
         Me.btnDelete.Size = New System.Drawing.Size(120, 46)
         Me.btnDelete.TabIndex = 6
         Me.btnDelete.Tooltip = "Delete the item from the list."

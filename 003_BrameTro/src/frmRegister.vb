@@ -111,20 +111,20 @@ Public Class frmRegister
 
     ''' <summary>
     ''' Sets AppID before asking the service and replaces oRegV with the reply. The first version
-    ''' component that is higher on the server decides the result; for example, server 2.0 against
-    ''' local 1.5 is true at Major.
+    ''' component that differs decides the result; for example, server 2.0 against local 1.5 is
+    ''' true at Major, and server 1.9 against local 2.0 is false at Major.
     ''' </summary>
     Public Function NeedsUpdate() As Boolean
         Dim ret As Boolean = False
         ' Check for Update
         My.Application.oRegV.AppID = 1
         My.Application.oRegV = oReg.GetVersion(My.Application.oRegV)
-        If My.Application.oRegV.Ver_Major > My.Application.Info.Version.Major Then
-            Return True
-        ElseIf My.Application.oRegV.Ver_Minor > My.Application.Info.Version.Minor Then
-            Return True
-        ElseIf My.Application.oRegV.Ver_Build > My.Application.Info.Version.Build Then
-            Return True
+        If My.Application.oRegV.Ver_Major <> My.Application.Info.Version.Major Then
+            Return My.Application.oRegV.Ver_Major > My.Application.Info.Version.Major
+        ElseIf My.Application.oRegV.Ver_Minor <> My.Application.Info.Version.Minor Then
+            Return My.Application.oRegV.Ver_Minor > My.Application.Info.Version.Minor
+        ElseIf My.Application.oRegV.Ver_Build <> My.Application.Info.Version.Build Then
+            Return My.Application.oRegV.Ver_Build > My.Application.Info.Version.Build
         ElseIf My.Application.oRegV.Ver_Revision > My.Application.Info.Version.Revision Then
             Return True
         Else

@@ -142,11 +142,12 @@ Public Class ucSearchPackage
 
     ''' <summary>
     ''' Toggles the parent tab between orange and yellow on each 1500 ms tick. It stops itself once
-    ''' no search thread is set.
+    ''' no search thread is set, leaving the colour as it is.
     ''' </summary>
     Private Sub Blink(ByVal sender As Object, ByVal e As EventArgs)
         If (thExecuteTaskAsync Is Nothing) Then
             DirectCast(sender, System.Windows.Forms.Timer).Stop()
+            Exit Sub
         End If
         If ParentTab.PredefinedTabColor = DevComponents.DotNetBar.eTabItemColor.Orange Then
             ParentTab.PredefinedTabColor = DevComponents.DotNetBar.eTabItemColor.Yellow
