@@ -27,10 +27,11 @@ Public Class SearchPackage
     ''' application folder, where SaveResultsToFile writes.
     ''' </summary>
     Public Sub LoadXMLFile()
+        Dim path As String = My.Application.Info.DirectoryPath & "\" & ResultsFileName
         If ResultsFileName.Trim.Length > 0 Then
-            If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\" & ResultsFileName) Then
+            If My.Computer.FileSystem.FileExists(path) Then
                 Dim doc As New XmlDocument
-                doc.Load(My.Application.Info.DirectoryPath & "\" & ResultsFileName)
+                doc.Load(path)
                 GetXMLResults(doc)
             End If
         End If
