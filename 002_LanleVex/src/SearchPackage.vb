@@ -1031,13 +1031,10 @@ Public Class SearchPackage
     ''' </summary>
     Public Function ParseDescription(ByVal inDesc As String) As String
 
-        Dim retValue As String = ""
         Dim strPattern As String = "<(.|\n)+?>"
 
         Dim myRegex As New Regex(strPattern)
-        retValue = myRegex.Replace(inDesc, " ")
-
-        Return retValue
+        Return myRegex.Replace(inDesc, " ")
 
     End Function
 

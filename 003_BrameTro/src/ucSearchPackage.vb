@@ -719,8 +719,8 @@ Public Class ucSearchPackage
 
             ' Strips the same 12-character " - Searching" suffix from the docking tab, because
             ' EndSearch does not run after an abort.
-            Dim str As String = CType(CType(Parent, DevComponents.DotNetBar.PanelDockContainer).DockContainerItem, DevComponents.DotNetBar.DockContainerItem).Text
-            CType(CType(Parent, DevComponents.DotNetBar.PanelDockContainer).DockContainerItem, DevComponents.DotNetBar.DockContainerItem).Text = str.Substring(0, str.Trim.Length - 12)
+            Dim str As String = CType(Parent, DevComponents.DotNetBar.PanelDockContainer).DockContainerItem.Text
+            CType(Parent, DevComponents.DotNetBar.PanelDockContainer).DockContainerItem.Text = str.Substring(0, str.Trim.Length - 12)
             nppLocation.Enabled = True
             nppCriteria.Enabled = True
             nppOptions.Enabled = True
