@@ -115,7 +115,6 @@ Public Class frmRegister
     ''' true at Major, and server 1.9 against local 2.0 is false at Major.
     ''' </summary>
     Public Function NeedsUpdate() As Boolean
-        Dim ret As Boolean = False
         ' Check for Update
         My.Application.oRegV.AppID = 1
         My.Application.oRegV = oReg.GetVersion(My.Application.oRegV)
@@ -206,7 +205,7 @@ Public Class frmRegister
         End If
     End Sub
 
-    Private Sub btnExit(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit1.Click
+    Private Sub btnExit1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit1.Click
         ' Escape reaches this too, because btnExit1 is the form's CancelButton.
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
